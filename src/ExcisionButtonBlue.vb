@@ -9,7 +9,7 @@ Public Class ExcisionButtonBlue
 
     Public Sub New()
         SetStyle(ControlStyles.SupportsTransparentBackColor Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw, True)
-        SetStyle(ControlStyles.StandardClick Or ControlStyles.StandardDoubleClick, False)
+        SetStyle(ControlStyles.StandardClick, False)
     End Sub
 
     Private Sub SetState(ByVal value As MouseState)
